@@ -1,0 +1,3 @@
+Public Class filtro
+
+End Class

@@ -259,7 +259,7 @@ Public Class MyPictureBox
         End If
         ' A box placed on the control named "rootPicture" paints the paper area, inset 250 units
         ' on every side, beneath its image.
-        If Me.Parent.Name = "rootPicture" Then
+        If Me.Parent IsNot Nothing AndAlso Me.Parent.Name = "rootPicture" Then
             e.Graphics.FillRectangle(_paperColor, New RectangleF(250, 250, originalSize.Width - 500, originalSize.Height - 500))
         End If
         ' Each paint draws one segment from prevPoint to drawLoc straight into _image and shows

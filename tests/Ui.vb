@@ -105,3 +105,20 @@ Module Ui
         Evento(c, metodo, New MouseEventArgs(botao, 1, x, y, 0))
     End Sub
 End Module
+
+Module Menus
+    ''' <summary>
+    ''' Clicks the item with this text on the open context menu that the program built for itself.
+    ''' </summary>
+    Public Sub Clicar(texto As String)
+        Dim lista = CType(GetType(ToolStripManager).GetField("toolstrips", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing), List(Of WeakReference))
+        Dim item As ToolStripItem = Nothing
+        For Each w As WeakReference In lista.ToList()
+            Dim m As ContextMenuStrip = TryCast(w.Target, ContextMenuStrip)
+            If m IsNot Nothing AndAlso m.Visible Then item = If(m.Items.Cast(Of ToolStripItem).FirstOrDefault(Function(i) i.Text = texto), item)
+        Next
+        Assert.NotNull(item)
+        item.Owner.Hide()
+        item.PerformClick()
+    End Sub
+End Module

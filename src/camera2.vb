@@ -42,7 +42,9 @@ Public Class camera2
         PictureBox1.Image = DirectCast(eventArgs.Frame.Clone(), Bitmap)
     End Sub
     Private Sub parar_Click(sender As System.Object, e As System.EventArgs) Handles parar.Click
-
+        If CAMERA IsNot Nothing Then
+            CAMERA.Stop()
+        End If
     End Sub
     Private Sub btSalvar_Click(sender As System.Object, e As System.EventArgs) Handles btSalvar.Click
         SaveFileDialog1.Filter = "Arquivos SubliSimples (*.jpeg*)|*.jpeg"

@@ -97,14 +97,14 @@ Public Class Exportar
                                                Dim menuItem2 = contextMenu.Items.Add("Exportar Seleção")
                                                menuItem2.Tag = 1
                                                AddHandler menuItem2.Click, Sub(a, b)
-
+                                                                               exportSelection(True, mn, rect)
                                                                            End Sub
                                                contextMenu.Show(rootpic, e.Location)
 
                                                Dim menuItem = contextMenu.Items.Add("Exportar Imagem Inteira")
                                                menuItem.Tag = 2
                                                AddHandler menuItem.Click, Sub(a, b)
-
+                                                                              exportSelection(False, mn, rect)
                                                                           End Sub
                                                contextMenu.Show(rootpic, e.Location)
 
@@ -200,6 +200,8 @@ Public Class Exportar
         ' The chosen extension decides the fill in _exportar: ".png" keeps transparency, and
         ' anything else gets the background colour.
         SaveFileDialog1.Filter = "Imagem JPEG|*.jpg|Imagem PNG|*.png"
+        ' The area the user selected on the preview, which _exportar below replaces.
+        Dim selecao As Rectangle = rootpic.getRectangle()
 
         If SaveFileDialog1.ShowDialog = DialogResult.OK Then
 
@@ -208,9 +210,11 @@ Public Class Exportar
             extension = Path.GetExtension(SaveFileDialog1.FileName).ToLower()
             Me._exportar(mn, rect, If(extension = ".png", True, False))
             If (crop) Then
+                rootpic.setRectangle(selecao)
+                rootpic.Refresh()
                 rootpic.crop()
             End If
-            rootpic.getImage().Save(SaveFileDialog1.FileName)
+            rootpic.getImage().Save(SaveFileDialog1.FileName, If(extension = ".png", Imaging.ImageFormat.Png, Imaging.ImageFormat.Jpeg))
 
             ' The name and path read here come from the SaveFileDialog1 on SubliSimples, not from
             ' this form's dialog; compar gets the text after the last backslash, so

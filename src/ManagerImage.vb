@@ -577,7 +577,7 @@ Public Class ManagerImage
                                          exported.setRectangle(r)
                                          exported.Refresh()
                                          exported.crop()
-                                         exported.getImage.Save(SubliSimples.SaveFileDialog1.FileName)
+                                         exported.getImage.Save(SubliSimples.SaveFileDialog1.FileName, If(ext = ".png", Imaging.ImageFormat.Png, Imaging.ImageFormat.Jpeg))
                                          Exportar.Hide()
                                          Dim fileName As String = SubliSimples.SaveFileDialog1.FileName
                                          ' Module1.compar gets only the text after the last

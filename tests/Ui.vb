@@ -53,8 +53,12 @@ Module Ui
                 Dim campo As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                 Mensagens.Add(If(campo Is Nothing, f.Text, campo.GetValue(f)))
             ElseIf Dialogo IsNot Nothing Then
-                Dialogo.FileName = Arquivo
+                Dim campos As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+                CType(GetType(FileDialog).GetField("fileNameComboBox", campos).GetValue(Dialogo), ComboBox).Text = Arquivo
+                Dim ok As Button = GetType(FileDialog).GetField("openSaveButton", campos).GetValue(Dialogo)
                 Dialogo = Nothing
+                ok.PerformClick()
+                Continue For
             End If
             f.DialogResult = DialogResult.OK
         Next

@@ -18,7 +18,7 @@ Public Class busca_google
     End Sub
 
     Dim mousePoint As Point
-    Dim imageManager As ManagerImage
+    Dim imageManager As ManagerImage = SubliSimples.imageManager
     Public WithEvents CurrentDocument As HtmlDocument
 
 

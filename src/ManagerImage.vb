@@ -739,7 +739,7 @@ Public Class ManagerImage
 
                                     If optionSelected = "word-art" Then
                                     End If
-                                    If Not layers.Last.Equals(t) Or optionSelected = "free-draw" Then
+                                    If Not t.Equals(layers.LastOrDefault) Or optionSelected = "free-draw" Then
                                         t.Cursor = cursorDraw
                                         rootPanelMouseMove(s, e)
                                     Else

@@ -13,6 +13,10 @@ Module Ui
     Public Mensagens As New List(Of String)
     Public Dialogo As FileDialog
     Public Arquivo As String
+    ''' <summary>
+    ''' Exceptions raised in the UI thread's message loop (a paint, a mouse event); a test fails on them.
+    ''' </summary>
+    Public Falhas As New List(Of Exception)
     Private alvo As Control
 
     Public Sub Run(a As Action)
@@ -20,6 +24,7 @@ Module Ui
             If alvo Is Nothing Then
                 Dim pronto As New ManualResetEvent(False)
                 Dim t As New Thread(Sub()
+                                        AddHandler Application.ThreadException, Sub(s, e) Falhas.Add(e.Exception)
                                         alvo = New Control()
                                         alvo.CreateControl()
                                         Dim timer As New Windows.Forms.Timer With {.Interval = 100}
@@ -43,6 +48,8 @@ Module Ui
                                               erro = ex
                                           End Try
                                       End Sub))
+        If erro Is Nothing AndAlso Falhas.Count > 0 Then erro = Falhas(0)
+        Falhas.Clear()
         If erro IsNot Nothing Then ExceptionDispatchInfo.Capture(erro).Throw()
     End Sub
 
@@ -82,7 +89,9 @@ Module Ui
         Dim f As SubliSimples = SubliSimples24.My.MyProject.Forms.SubliSimples
         f.Show()
         f.Button_cursor.RaiseClick()
+        Dim antigas As List(Of MyPictureBox) = f.imageManager.getLayers().ToList()
         f.imageManager.resetAll()
+        antigas.ForEach(Sub(c) c.Dispose())
         f.zoomTrack.Value = 3
         Return f
     End Function

@@ -806,6 +806,8 @@ Partial Class SubliSimples
         'ToolStrip1
         '
         Me.ToolStrip1.Dock = System.Windows.Forms.DockStyle.Left
+        Me.ToolStrip1.AutoSize = False
+        Me.ToolStrip1.Size = New System.Drawing.Size(8, 400)
         Me.ToolStrip1.Name = "ToolStrip1"
         '
         'ListBox1
@@ -896,7 +898,7 @@ Partial Class SubliSimples
         'SubliSimples
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.ClientSize = New System.Drawing.Size(1260, 800)
         Me.KeyPreview = True
         Me.Name = "SubliSimples"

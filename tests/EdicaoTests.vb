@@ -38,6 +38,11 @@ Public Class EdicaoTests
                    Assert.Equal(CInt(9 / 2.54F * g.DpiY), r.Height)
                    Assert.InRange(r.X, 249, 251)
                    Assert.Equal(20D, f.UpDown_tx.Value)
+                   ' the right-click preset reads the shirt size from configuracoes
+                   Ui.Mouse(c, "OnMouseDown", 300, 300, MouseButtons.Right)
+                   Menus.Clicar("Aplicar Tamanho de Camiseta")
+                   Assert.Equal(CInt(29 / 2.54F * g.DpiX), c.getRectangle().Width)
+                   Assert.Equal(20D, f.UpDown_ty.Value)
                End Sub)
     End Sub
 

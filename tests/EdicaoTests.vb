@@ -79,14 +79,23 @@ Public Class EdicaoTests
                End Sub)
     End Sub
 
+    ''' <summary>
+    ''' Three layers a, b, c, bottom to top, each at its own place.
+    ''' </summary>
+    Private Shared Sub Tres(f As SubliSimples, ByRef a As MyPictureBox, ByRef b As MyPictureBox, ByRef c As MyPictureBox)
+        a = Ui.Camada(f, Color.Red, 50, 50)
+        b = Ui.Camada(f, Color.Green, 50, 50)
+        c = Ui.Camada(f, Color.Blue, 50, 50)
+        b.setRectangle(New Rectangle(400, 400, 50, 50))
+        c.setRectangle(New Rectangle(500, 500, 50, 50))
+    End Sub
+
     <Fact>
     Public Sub DeleteRemoveACamadaEMantemACorrente()
         Ui.Run(Sub()
                    Dim f As SubliSimples = Ui.Principal()
-                   Dim a As MyPictureBox = Ui.Camada(f, Color.Red, 50, 50)
-                   Dim b As MyPictureBox = Ui.Camada(f, Color.Green, 50, 50)
-                   Dim c As MyPictureBox = Ui.Camada(f, Color.Blue, 50, 50)
-                   b.setRectangle(New Rectangle(400, 400, 50, 50))
+                   Dim a, b, c As MyPictureBox
+                   Tres(f, a, b, c)
                    Selecionar(b, 420, 420)
                    Ui.Evento(f, "OnKeyDown", New KeyEventArgs(Keys.Delete))
                    Assert.Equal({a, c}, f.imageManager.getLayers())
@@ -99,11 +108,8 @@ Public Class EdicaoTests
     Public Sub FrenteETrasReordenamListaEControles()
         Ui.Run(Sub()
                    Dim f As SubliSimples = Ui.Principal()
-                   Dim a As MyPictureBox = Ui.Camada(f, Color.Red, 50, 50)
-                   Dim b As MyPictureBox = Ui.Camada(f, Color.Green, 50, 50)
-                   Dim c As MyPictureBox = Ui.Camada(f, Color.Blue, 50, 50)
-                   b.setRectangle(New Rectangle(400, 400, 50, 50))
-                   c.setRectangle(New Rectangle(500, 500, 50, 50))
+                   Dim a, b, c As MyPictureBox
+                   Tres(f, a, b, c)
                    Selecionar(a, 260, 260)
                    f.ButtonItem_frente.RaiseClick()
                    Assert.Equal({b, c, a}, f.imageManager.getLayers())

@@ -107,7 +107,8 @@ Public Class SubliSimples
     '==== Size, place and order ====
     Private Sub UpDown_KeyDown(sender As Object, e As KeyEventArgs) Handles UpDown_x.KeyDown, UpDown_y.KeyDown, UpDown_tx.KeyDown, UpDown_ty.KeyDown
         If e.KeyCode = Keys.Enter Then
-            imageManager.setSize(New SizeF(UpDown_tx.Value, UpDown_ty.Value), New PointF(UpDown_x.Value, UpDown_y.Value))
+            Dim cm = Function(u As NumericUpDown) Convert.ToDecimal(u.Text.Replace(".", ","))
+            imageManager.setSize(New SizeF(cm(UpDown_tx), cm(UpDown_ty)), New PointF(cm(UpDown_x), cm(UpDown_y)))
         End If
     End Sub
 

@@ -43,6 +43,12 @@ Public Class EdicaoTests
                    Menus.Clicar("Aplicar Tamanho de Camiseta")
                    Assert.Equal(CInt(29 / 2.54F * g.DpiX), c.getRectangle().Width)
                    Assert.Equal(20D, f.UpDown_ty.Value)
+                   ' one key typed into a field that a click filled, then Enter, sizes the layer in cm
+                   Dim d As MyPictureBox = Ui.Camada(f, Color.Blue, 100, 80)
+                   Selecionar(d, 300, 300)
+                   f.UpDown_tx.Controls.OfType(Of TextBox).First.Text = "4"
+                   Ui.Evento(f.UpDown_tx, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                   Assert.Equal(CInt(4 / 2.54F * g.DpiX), d.getRectangle().Width)
                End Sub)
     End Sub
 

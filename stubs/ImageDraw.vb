@@ -20,7 +20,7 @@ Namespace Neodynamic.SDK.ImageDraw
         Public Property Height As Integer = 500
         ''' <summary>True centres each line in the box; False sets it from the top-left.</summary>
         Public Property Justify As Boolean = True
-        ''' <summary>Degrees, turned about the box centre.</summary>
+        ''' <summary>Degrees; justified text turns about the box centre, other text about its own centre.</summary>
         Public Property Angle As Single = 0
 
         Public Function GetImage() As Bitmap
@@ -38,7 +38,8 @@ Namespace Neodynamic.SDK.ImageDraw
                 End Try
                 path.AddString(Text, family, FontStyle.Regular, FontSize * 96 / 72, New RectangleF(0, 0, bmp.Width, bmp.Height), sf)
                 Using m As New Matrix()
-                    m.RotateAt(Angle, New PointF(bmp.Width / 2.0F, bmp.Height / 2.0F))
+                    Dim c As RectangleF = If(Justify, New RectangleF(0, 0, bmp.Width, bmp.Height), path.GetBounds())
+                    m.RotateAt(Angle, New PointF(c.X + c.Width / 2.0F, c.Y + c.Height / 2.0F))
                     path.Transform(m)
                 End Using
                 Dim bounds As RectangleF = path.GetBounds()

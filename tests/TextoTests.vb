@@ -30,6 +30,13 @@ Public Class TextoTests
                    f.TrackBar10.Value = 2
                    Assert.True(Conta(t.getImage(), Color.Black) > 20)
                    Assert.True(Conta(t.getImage(), Color.Red) > 20)
+                   ' a text that is not justified, turned, stays on the layer
+                   f.CheckBox3.Checked = False
+                   f.TrackBar15.Value = 600
+                   f.TrackBar14.Value = 200
+                   f.TextBox5.Text = "Caneca"
+                   f.TrackBar17.Value = 30
+                   Assert.True(Conta(t.getImage(), Color.Red) > 20)
                End Sub)
     End Sub
 

@@ -190,8 +190,8 @@ Public Class Exportar
 
         ' The panel is cleared first, so it never holds more than the one picture box.
         Me.Panel1.Controls.Clear()
-        Me.Panel1.Controls.Add(rootpic)
         _resize()
+        Me.Panel1.Controls.Add(rootpic)
         Return rootpic
     End Function
 

@@ -33,7 +33,14 @@ Public Class ExportarTests
         Ui.Run(Sub()
                    Dim f As SubliSimples = Pagina()
                    Dim papel As New Size(f.rootPicture.Width - 500, f.rootPicture.Height - 500)
-                   Dim img As Bitmap = Salvar(Abrir(f), "Exportar Imagem Inteira", "pagina.png")
+                   Dim ex As Exportar = Abrir(f)
+                   ' the preview lies wholly inside the window, also after a resize
+                   Dim caixa As Control = ex.Panel1.Controls(0)
+                   Assert.True(ex.Panel1.ClientRectangle.Contains(caixa.Bounds), caixa.Bounds.ToString)
+                   ex.Height -= 40
+                   Ui.Esperar(200)
+                   Assert.True(ex.Panel1.ClientRectangle.Contains(caixa.Bounds), caixa.Bounds.ToString)
+                   Dim img As Bitmap = Salvar(ex, "Exportar Imagem Inteira", "pagina.png")
                    Assert.Equal(papel, img.Size)
                    Assert.Equal(Color.Red.ToArgb, img.GetPixel(10, 10).ToArgb)
                    Assert.Equal(Color.Blue.ToArgb, img.GetPixel(170, 270).ToArgb)

@@ -30,6 +30,11 @@ Public Class camera2
         ' TopMost is turned off while the device dialog is open so the dialog is not hidden behind
         ' this window.
         If Formr.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            ' A device started before is stopped and unhooked, so only the chosen one sends frames.
+            If CAMERA IsNot Nothing Then
+                CAMERA.Stop()
+                RemoveHandler CAMERA.NewFrame, AddressOf Captured
+            End If
             CAMERA = Formr.VideoDevice
             AddHandler CAMERA.NewFrame, New NewFrameEventHandler(AddressOf Captured)
             CAMERA.Start()
@@ -37,11 +42,22 @@ Public Class camera2
         Me.TopMost = True
     End Sub
     Private Sub Captured(ByVal sender As Object, ByVal eventArgs As NewFrameEventArgs)
-        ' Each frame is cloned twice, so bmp and the preview each hold their own copy.
+        ' Each frame is cloned twice, so bmp and the preview each hold their own copy; the copies
+        ' of the frame before are released, except the one that PictureBox2 keeps.
+        If bmp IsNot Nothing Then bmp.Dispose()
         bmp = DirectCast(eventArgs.Frame.Clone(), Bitmap)
-        PictureBox1.Image = DirectCast(eventArgs.Frame.Clone(), Bitmap)
+        Dim frame As Bitmap = DirectCast(eventArgs.Frame.Clone(), Bitmap)
+        ' Frames arrive on the device's thread, so the preview is changed on the window's thread.
+        BeginInvoke(Sub()
+                        Dim anterior As Image = PictureBox1.Image
+                        PictureBox1.Image = frame
+                        If anterior IsNot Nothing AndAlso anterior IsNot PictureBox2.Image Then anterior.Dispose()
+                    End Sub)
     End Sub
-    Private Sub parar_Click(sender As System.Object, e As System.EventArgs) Handles parar.Click
+    ''' <summary>
+    ''' Also runs when the window closes, so the device's thread stops before the window goes.
+    ''' </summary>
+    Private Sub parar_Click(sender As System.Object, e As System.EventArgs) Handles parar.Click, Me.FormClosing
         If CAMERA IsNot Nothing Then
             CAMERA.Stop()
         End If
@@ -49,6 +65,7 @@ Public Class camera2
     Private Sub btSalvar_Click(sender As System.Object, e As System.EventArgs) Handles btSalvar.Click
         SaveFileDialog1.Filter = "Arquivos SubliSimples (*.jpeg*)|*.jpeg"
         PictureBox2.Image = PictureBox1.Image
+        If PictureBox2.Image Is Nothing Then Return
         Dim FILE_NAME As String
         ' A separate copy taken before the dialog opens, so frames arriving meanwhile do not
         ' change what is saved.
@@ -58,6 +75,7 @@ Public Class camera2
             FILE_NAME = SaveFileDialog1.FileName
             bmpsalva.Save(FILE_NAME, Imaging.ImageFormat.Jpeg)
         End If
+        bmpsalva.Dispose()
 
 
     End Sub

@@ -129,9 +129,10 @@ Public Class z_buscamodelos
 
         Dim uri As New Uri(enderecoBase)
 
-        ' A bare "./" is treated as the site root and then handled by the leading-slash rule
-        ' below.
-        If caminhoRelativo = "./" Then caminhoRelativo = "/"
+        ' A bare "./" is the page's own folder.
+        If caminhoRelativo = "./" Then caminhoRelativo = ""
+        ' Protocol-relative links ("//host/...") keep only the scheme of the base.
+        If caminhoRelativo.StartsWith("//") Then Return uri.Scheme & ":" & caminhoRelativo
         ' Root-relative links keep only the scheme and host of the base and drop its whole path.
         If caminhoRelativo.StartsWith("/") Then Return uri.Scheme & Uri.SchemeDelimiter & uri.Authority & caminhoRelativo
 
@@ -139,9 +140,10 @@ Public Class z_buscamodelos
         ' Cuts anything after "?" and any trailing slashes so the last segment can be examined.
         path = path.Split("?")(0).TrimEnd("/")
 
-        ' A last segment containing a dot is taken as a file name and removed, e.g.
-        ' "/loja/pag.html" becomes "/loja", so links resolve against the folder.
-        If path.Split("/")(path.Split("/").Count - 1).Contains(".") Then
+        ' Unless the address ends in a slash, its last segment is the page, not a folder, and is
+        ' removed, e.g. "/loja/pag.html" and "/loja/pag" become "/loja", so links resolve against
+        ' the folder.
+        If Not uri.AbsolutePath.EndsWith("/") Then
             path = path.Substring(0, path.LastIndexOf("/"))
         End If
 
@@ -171,9 +173,9 @@ Public Class z_buscamodelos
             Dim wc As New WebClient
             Dim streamHTML As String = wc.DownloadString(url)
 
-            ' Group 1 takes either a double-quoted value or, when unquoted, the run of
-            ' non-whitespace after the equals sign; IgnoreCase lets "SRC" match too.
-            Dim padraoHref = "src\s*=\s*(?:""(?<1>[^""]*)""|(?<1>\S+))"
+            ' Group 1 takes a double- or single-quoted value or, when unquoted, the run of
+            ' characters up to whitespace or the tag's end; IgnoreCase lets "SRC" match too.
+            Dim padraoHref = "src\s*=\s*(?:""(?<1>[^""]*)""|'(?<1>[^']*)'|(?<1>[^\s>]+))"
 
             Dim matches As MatchCollection = Regex.Matches(streamHTML, padraoHref, RegexOptions.IgnoreCase Or RegexOptions.Compiled)
 

@@ -21,7 +21,7 @@ Public Class ModelosTests
         base = "http://127.0.0.1:" & CType(l.LocalEndpoint, IPEndPoint).Port
         Dim pagina As Byte() = Encoding.UTF8.GetBytes("<html><body><a href=""a-150x150.png"">a</a> <a href=""b-300x300.jpg"">b</a>" &
             "<a href=""c-300x300.jpg"">c</a><a href=""d-600x600.png"">d</a><a href=""mailto:loja@exemplo.com"">m</a>" &
-            "<a href=""../img/e-300x300.png"">e</a></body></html>")
+            "<a href=""../img/e-300x300.png"">e</a><a href=""//cdn.exemplo.com/f-300x300.png"">f</a></body></html>")
         Dim imagem As New IO.MemoryStream()
         Using b As New Bitmap(30, 20)
             Using g As Graphics = Graphics.FromImage(b)
@@ -38,7 +38,7 @@ Public Class ModelosTests
                                                       Dim linha As String = r.ReadLine()
                                                       While r.ReadLine() <> ""
                                                       End While
-                                                      Dim corpo As Byte() = If(linha.Contains(".html"), pagina, imagem.ToArray())
+                                                      Dim corpo As Byte() = If(linha.Contains(".png") Or linha.Contains(".jpg"), imagem.ToArray(), pagina)
                                                       Dim cab As Byte() = Encoding.ASCII.GetBytes("HTTP/1.1 200 OK" & vbCrLf & "Content-Length: " & corpo.Length & vbCrLf & "Connection: close" & vbCrLf & vbCrLf)
                                                       s.Write(cab, 0, cab.Length)
                                                       s.Write(corpo, 0, corpo.Length)
@@ -68,7 +68,9 @@ Public Class ModelosTests
                        Dim pagina As String = base & "/loja/pagina.html"
                        Assert.Equal({base & "/loja/b-300x300.jpg"}, Listar(f, f.ButtonItem_modCanecas, pagina, "b"))
                        Assert.Equal({base & "/loja/a-150x150.png"}, Listar(f, f.ButtonItem_mod150, pagina, ""))
-                       Assert.Equal({base & "/loja/b-300x300.jpg", base & "/loja/c-300x300.jpg", base & "/img/e-300x300.png"}, Listar(f, f.ButtonItem_modAlmofadas, pagina, ""))
+                       ' a page address with no extension, and a link to another host
+                       Assert.Equal({base & "/loja/b-300x300.jpg", base & "/loja/c-300x300.jpg", base & "/img/e-300x300.png", "http://cdn.exemplo.com/f-300x300.png"},
+                                    Listar(f, f.ButtonItem_modAlmofadas, base & "/loja/pagina", ""))
                        Ui.Mensagens.Clear()
                        Assert.Empty(Listar(f, f.ButtonItem_modCamisetas, "http://127.0.0.1:1/loja/pagina.html", ""))
                        Assert.Single(Ui.Mensagens)

@@ -13,7 +13,9 @@ Public Class busca_google
 
     Private Sub WebBrowser1_DocumentCompleted(sender As Object, e As WebBrowserDocumentCompletedEventArgs) Handles WebBrowser1.DocumentCompleted
         Dim Doc As HtmlDocument = Me.WebBrowser1.Document
-        ' Each completed load gives a new Document, so the handler is attached to its body again.
+        ' Each completed load gives a new Document, so the handler is attached to its body again; a
+        ' page with frames completes several times with the same body, which keeps one handler.
+        RemoveHandler Doc.Body.DoubleClick, New HtmlElementEventHandler(AddressOf WebBrowser1_DoubleClick)
         AddHandler Doc.Body.DoubleClick, New HtmlElementEventHandler(AddressOf WebBrowser1_DoubleClick)
     End Sub
 
@@ -28,7 +30,7 @@ Public Class busca_google
             Dim captureXY As HtmlElement
             captureXY = CurrentDocument.GetElementFromPoint(mousePoint)
 
-            mousePoint = New Point(e.MousePosition.X, e.MousePosition.Y)
+            mousePoint = New Point(e.ClientMousePosition.X, e.ClientMousePosition.Y)
             captureXY = CurrentDocument.GetElementFromPoint(mousePoint)
 
 

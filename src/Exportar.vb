@@ -46,13 +46,16 @@ Public Class Exportar
         ' JPEG has no transparency, so the kept area gets the Panel3 background colour first; for
         ' PNG it stays transparent.
         If Not png Then
-            g.FillRectangle(New SolidBrush(configuracoes.Panel3.BackColor), 250, 250, rect.Width - 500, rect.Height - 500)
+            Using fundo As New SolidBrush(configuracoes.Panel3.BackColor)
+                g.FillRectangle(fundo, 250, 250, rect.Width - 500, rect.Height - 500)
+            End Using
         End If
         For Each layer As MyPictureBox In layers
 
             ' Layers are drawn in list order, so later layers cover earlier ones.
             g.DrawImage(layer.getImage(), layer.getRectangle())
         Next
+        g.Dispose()
 
         ' For a rect of 1500 by 1000 this copies the region at (250, 250) of size 1000 by 500 into
         ' r1.
@@ -77,10 +80,11 @@ Public Class Exportar
         rootpic._active = True
         rootpic.cropSelector()
 
-        ' Replaces the full-size rectangle set above with the initial selection at (500, 500),
-        ' sized 20 percent of the image, such as 200 by 100 for a 1000 by 500 image, since the
-        ' control still has the image's size here.
-        rootpic.setRectangle(New Drawing.Rectangle(500, 500, rootpic.Width * 20 / 100, rootpic.Height * 20 / 100))
+        ' Replaces the full-size rectangle set above with the initial selection at (500, 500), or
+        ' nearer the corner where the image is too small for it to fit there, sized 20 percent of
+        ' the image, such as 200 by 100 at (500, 400) for a 1000 by 500 image, since the control
+        ' still has the image's size here.
+        rootpic.setRectangle(New Drawing.Rectangle(Math.Min(500, rootpic.Width * 80 / 100), Math.Min(500, rootpic.Height * 80 / 100), rootpic.Width * 20 / 100, rootpic.Height * 20 / 100))
 
 
         AddHandler rootpic.MouseDown, (Sub(s, e)

@@ -69,6 +69,9 @@ Public Class ExportarTests
                    Assert.True(p.G > 100 AndAlso p.R < 60, p.ToString)
                    Dim fundo As Color = img.GetPixel(sel.Width - 5, sel.Height - 5)
                    Assert.True(fundo.R > 240 AndAlso fundo.G > 240 AndAlso fundo.B > 240, fundo.ToString)
+                   ' on an image 300 pixels tall the first selection lies inside it
+                   pic = ex._exportar(f.imageManager, New Rectangle(0, 0, 900, 800), False)
+                   Assert.True(New Rectangle(0, 0, 400, 300).Contains(pic.getRectangle()), pic.getRectangle().ToString)
                End Sub)
     End Sub
 

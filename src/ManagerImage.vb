@@ -555,7 +555,8 @@ Public Class ManagerImage
                                      rootPicture.Visible = False
                                      Dim zoomAtual As Integer = SubliSimples.zoomTrack.Value
                                      ' The zoom slider is set to 3 while the root picture is
-                                     ' hidden, so the render below is done at that zoom level.
+                                     ' hidden, so the render below is done at that zoom level;
+                                     ' the zoom before is set back at the end.
                                      SubliSimples.zoomTrack.Value = 3
                                      rootPicture.Visible = True
                                      Dim selected As MyPictureBox = layerActive(0)
@@ -588,6 +589,7 @@ Public Class ManagerImage
                                          Module1.compar = parts(parts.Length - 1)
                                          Module1.save = SubliSimples.SaveFileDialog1.FileName
                                      End If
+                                     SubliSimples.zoomTrack.Value = zoomAtual
                                  End If
                              End Sub
         m.Show(rootPanel, e.Location)
@@ -736,6 +738,7 @@ Public Class ManagerImage
                                     ' The position label shows canvas coordinates in centimetres
                                     ' to one decimal. Point 300 at 96 DPI reads as 7.9.
                                     cursorPositionLabel.Text = FormatNumber(((l.X * 2.54D) / aux.DpiX), 1).ToString & " - " & FormatNumber(((l.Y * 2.54D) / aux.DpiY), 1).ToString & "cm"
+                                    aux.Dispose()
 
                                     If optionSelected = "word-art" Then
                                     End If
@@ -861,6 +864,8 @@ Public Class ManagerImage
     ''' </summary>
     Public Sub setOptionSelected(v As String)
         optionSelected = v
+        ' A handle seen while hovering in the mode before must not start a resize in this one.
+        resizeImageDirection = Nothing
         ' Only layers selected at this moment get a crop frame, so a layer must be selected before
         ' a crop mode is chosen.
         If v = "crop-square" Or v = "crop-circle" Then
@@ -1218,7 +1223,7 @@ Public Class ManagerImage
 
     Public Function isActive(p As MyPictureBox) As Boolean
         For Each a As MyPictureBox In layerActive
-            Return a.Equals(p)
+            If a.Equals(p) Then Return True
         Next
         Return False
     End Function

@@ -188,12 +188,15 @@ Public Class MyPictureBox
         End If
         ' If the clipped area still cannot be cloned, for instance when it has no width, the whole
         ' rendered image is kept instead.
+        bmpCropped.Dispose()
         Try
             bmpCropped = bmpTemp.Clone(areaSource2, bmpTemp.PixelFormat)
         Catch ex As Exception
             areaSource2 = New Rectangle(0, 0, _rect.Width, _rect.Height)
             bmpCropped = bmpTemp.Clone(areaSource2, bmpTemp.PixelFormat)
         End Try
+        gTemp.Dispose()
+        bmpTemp.Dispose()
         ' The ellipse is filled with a texture of the copied pixels on a new bitmap, so everything
         ' outside it stays transparent.
         If Not cropStyleSquare Then
@@ -213,6 +216,8 @@ Public Class MyPictureBox
                     g2.FillPath(TB, GP)
                 End Using
             End Using
+            g2.Dispose()
+            bmpCropped.Dispose()
             bmpCropped = bmp2
         End If
         ' The cropped pixels become the clean source first, so later adjustments start from them.
@@ -297,6 +302,7 @@ Public Class MyPictureBox
 
             Dim g As Graphics = Graphics.FromImage(_image)
             g.DrawLine(myPen, cPoint.X, cPoint.Y, prevPoint.X, prevPoint.Y)
+            g.Dispose()
             e.Graphics.DrawImage(_image, 0, 0, originalSize.Width, originalSize.Height)
             prevPoint = cPoint
             ' Each segment refreshes the clean copy, so later adjustments keep the strokes.
@@ -366,6 +372,7 @@ Public Class MyPictureBox
                         Dim bmpTemp As New Bitmap(_rect.Width, _rect.Height)
                         Dim gTemp As Graphics = Graphics.FromImage(bmpTemp)
                         gTemp.DrawImage(getImage(), 0, 0, _rect.Width, _rect.Height)
+                        gTemp.Dispose()
 
                         ' Example: _rect (100,100,200,150) and frame (130,120,80,60) give
                         ' _areaSource (30,20,80,60).
@@ -389,6 +396,7 @@ Public Class MyPictureBox
                             ' size.
                             e.Graphics.DrawImage(bmpTemp, _areaCrop, _areaSource, GraphicsUnit.Pixel) 'crop right
                         End If
+                        bmpTemp.Dispose()
                 End Select
             End If
             myFinishDraw(e.Graphics)
@@ -672,6 +680,8 @@ Public Class MyPictureBox
         Dim iaBrightnessAttributes As New ImageAttributes
         iaBrightnessAttributes.SetColorMatrix(cm, ColorMatrixFlag.Default, ColorAdjustType.Bitmap)
         g.DrawImage(img, rc, 0, 0, img.Width, img.Height, GraphicsUnit.Pixel, iaBrightnessAttributes)
+        iaBrightnessAttributes.Dispose()
+        g.Dispose()
         Return img
     End Function
     ''' <summary>
@@ -688,6 +698,7 @@ Public Class MyPictureBox
         ia.SetColorMatrix(cm, Imaging.ColorMatrixFlag.Default, Imaging.ColorAdjustType.Bitmap)
         G.DrawImage(img, New Rectangle(0, 0, NewBmp.Width, NewBmp.Height), 0, 0, img.Width, img.Height, GraphicsUnit.Pixel, ia)
         G.Dispose()
+        ia.Dispose()
         Return NewBmp
     End Function
     ''' <summary>
@@ -775,6 +786,7 @@ Public Class MyPictureBox
         ' pixels at 96 dpi gives 5.61, in UpDown_tx and UpDown_ty on SubliSimples.
         SubliSimples.UpDown_tx.Text = FormatNumber(Convert.ToSingle(imWid * 2.54D) / gr.DpiX, 2).ToString
         SubliSimples.UpDown_ty.Text = FormatNumber(Convert.ToSingle(imHgt * 2.54D) / gr.DpiY, 2).ToString
+        gr.Dispose()
         Return bm
     End Function
 End Class

@@ -88,6 +88,7 @@ Public Class aumentar
                     mEdge = EdgeEnum.None
             End Select
         End If
+        g.Dispose()
     End Sub
 
 

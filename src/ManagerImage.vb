@@ -64,7 +64,7 @@ Public Class ManagerImage
     ''' True from a select press on the top layer until the matching release. While set, hovering
     ''' over an image shows a cross cursor instead of updating the hover highlight.
     ''' </summary>
-    Dim __down = False
+    Dim selectDown = False
     ''' <summary>
     ''' Layers in stacking order, bottom first and top last, matching the nesting of the controls.
     ''' layers.First is the child of rootPanel and layers.Last is the one that receives the
@@ -202,9 +202,9 @@ Public Class ManagerImage
             pictureToDraw._active = True
             ' The controls are found by name through nested Controls collections. Renaming any of
             ' them in the designer makes the lookup return Nothing, and the next line then fails.
-            Dim p As Panel = CType(colunaDireita.Controls("TabControl3").Controls("TabPage3").Controls("Panel3"), Global.System.Windows.Forms.Panel)
-            Dim t As TrackBar = CType(colunaDireita.Controls("TabControl4").Controls("TabPage4").Controls("TrackBar8"), Global.System.Windows.Forms.TrackBar)
-            Dim pB As PictureBox = CType(p.Controls("PictureBox6"), Global.System.Windows.Forms.PictureBox)
+            Dim p As Panel = colunaDireita.Controls("TabControl3").Controls("TabPage3").Controls("Panel3")
+            Dim t As TrackBar = colunaDireita.Controls("TabControl4").Controls("TabPage4").Controls("TrackBar8")
+            Dim pB As PictureBox = p.Controls("PictureBox6")
             Dim sBrush As Brush = New SolidBrush(pB.BackColor)
             Dim cPen = New Pen(sBrush)
             cPen.DashStyle = Drawing2D.DashStyle.Solid
@@ -240,7 +240,6 @@ Public Class ManagerImage
         If Not mouseDown Then
             Exit Sub
         End If
-        Dim inf As TabPage = CType(colunaDireita.Controls("TabControl1").Controls("TabPage1"), Global.System.Windows.Forms.TabPage)
         Dim l As Point = recalculeLocation(e.Location)
         For Each p As MyPictureBox In layerActive
             If optionSelected = "free-draw" Then
@@ -258,8 +257,8 @@ Public Class ManagerImage
                     Dim aux As Graphics = p.CreateGraphics
                     ' Pixels become centimetres by multiplying by 2.54 and dividing by the DPI. At
                     ' 96 DPI, Y = 378 shows as 10.00.
-                    SubliSimples.UpDown_y.Text = FormatNumber(((r.Y * 2.54D) / aux.DpiX), 2).ToString
-                    SubliSimples.UpDown_x.Text = FormatNumber(((r.X * 2.54D) / aux.DpiX), 2).ToString
+                    SubliSimples.UpDown_y.Text = FormatNumber(((r.Y * 2.54D) / aux.DpiX), 2)
+                    SubliSimples.UpDown_x.Text = FormatNumber(((r.X * 2.54D) / aux.DpiX), 2)
                 End If
             End If
             p.Refresh()
@@ -287,9 +286,8 @@ Public Class ManagerImage
                 calcResize(r, l)
                 calcResize(rWithoutRotate, l)
                 Dim aux As Graphics = p.CreateGraphics
-                Dim inf As TabPage = CType(colunaDireita.Controls("TabControl1").Controls("TabPage1"), Global.System.Windows.Forms.TabPage)
-                SubliSimples.UpDown_tx.Text = FormatNumber(((r.Width * 2.54D) / aux.DpiX), 2).ToString
-                SubliSimples.UpDown_ty.Text = FormatNumber(((r.Height * 2.54D) / aux.DpiY), 2).ToString
+                SubliSimples.UpDown_tx.Text = FormatNumber(((r.Width * 2.54D) / aux.DpiX), 2)
+                SubliSimples.UpDown_ty.Text = FormatNumber(((r.Height * 2.54D) / aux.DpiY), 2)
                 SubliSimples.NumericUpDown_girar.Value = 0
                 p.setRectangle(r)
                 p.setRectangleWithoutRotate(r)
@@ -313,8 +311,8 @@ Public Class ManagerImage
     ''' </summary>
     Private Sub calcResize(ByRef rect As Rectangle, _loc As Point)
         Dim minimumSize As Single = 15
-        Dim originalWidth As Single = CSng(rect.Width)
-        Dim originalheight As Single = CSng(rect.Height)
+        Dim originalWidth As Single = rect.Width
+        Dim originalheight As Single = rect.Height
         Select Case resizeImageDirection
             Case "left-top"
                 ' Example for "left-top" with a 200x100 rect: the pointer moves 10 left, so
@@ -435,7 +433,7 @@ Public Class ManagerImage
                                         Continue For
                                     End If
 
-                                    Dim c As MyPictureBox = CType(p.Controls("layer"), MyPictureBox)
+                                    Dim c As MyPictureBox = p.Controls("layer")
                                     ' The layer above is first handed to this layer's parent so
                                     ' the chain stays connected, and then this layer is hung under
                                     ' the current top layer. Example: root→A→B→C with B selected
@@ -465,7 +463,7 @@ Public Class ManagerImage
                                          Continue For
                                      End If
                                      If p.HasChildren Then
-                                         Dim c As MyPictureBox = CType(p.Controls("layer"), MyPictureBox)
+                                         Dim c As MyPictureBox = p.Controls("layer")
                                          c.Parent = p.Parent
                                      End If
 
@@ -489,12 +487,11 @@ Public Class ManagerImage
 
         Dim t3 As ToolStripItem = m.Items.Add("Aplicar Tamanho de Caneca")
         AddHandler t3.Click, Sub()
-                                 Dim aux As Graphics = rootPicture.CreateGraphics
                                  ' Mug width and height in centimetres come from the settings
                                  ' form. The position comes from the current X/Y fields, so the
                                  ' image keeps its place while taking the preset size.
-                                 Dim wInCm As Decimal = Convert.ToDecimal(configuracoes.NumericUpDown1.Value)
-                                 Dim hInCm As Decimal = Convert.ToDecimal(configuracoes.NumericUpDown0.Value)
+                                 Dim wInCm As Decimal = configuracoes.NumericUpDown1.Value
+                                 Dim hInCm As Decimal = configuracoes.NumericUpDown0.Value
                                  ' Dots become commas before Convert.ToDecimal, which parses with
                                  ' the current culture. Under a comma-decimal culture, "12.50" is
                                  ' read as 12.5.
@@ -507,9 +504,8 @@ Public Class ManagerImage
 
         Dim t4 As ToolStripItem = m.Items.Add("Aplicar Tamanho de Camiseta")
         AddHandler t4.Click, Sub()
-                                 Dim aux As Graphics = rootPicture.CreateGraphics
-                                 Dim wInCm As Decimal = Convert.ToDecimal(configuracoes.NumericUpDown4.Value)
-                                 Dim hInCm As Decimal = Convert.ToDecimal(configuracoes.NumericUpDown5.Value)
+                                 Dim wInCm As Decimal = configuracoes.NumericUpDown4.Value
+                                 Dim hInCm As Decimal = configuracoes.NumericUpDown5.Value
                                  Dim xInCm As Decimal = Convert.ToDecimal(SubliSimples.UpDown_x.Text.Replace(".", ","))
                                  Dim yInCm As Decimal = Convert.ToDecimal(SubliSimples.UpDown_y.Text.Replace(".", ","))
                                  Me.setSize(New SizeF((wInCm), (hInCm)), New PointF(xInCm, yInCm))
@@ -519,9 +515,8 @@ Public Class ManagerImage
 
         Dim t5 As ToolStripItem = m.Items.Add("Aplicar Tamanho de Almofada")
         AddHandler t5.Click, Sub()
-                                 Dim aux As Graphics = rootPicture.CreateGraphics
-                                 Dim wInCm As Decimal = Convert.ToDecimal(configuracoes.NumericUpDown2.Value)
-                                 Dim hInCm As Decimal = Convert.ToDecimal(configuracoes.NumericUpDown3.Value)
+                                 Dim wInCm As Decimal = configuracoes.NumericUpDown2.Value
+                                 Dim hInCm As Decimal = configuracoes.NumericUpDown3.Value
                                  Dim xInCm As Decimal = Convert.ToDecimal(SubliSimples.UpDown_x.Text.Replace(".", ","))
                                  Dim yInCm As Decimal = Convert.ToDecimal(SubliSimples.UpDown_y.Text.Replace(".", ","))
                                  Me.setSize(New SizeF((wInCm), (hInCm)), New PointF(xInCm, yInCm))
@@ -531,9 +526,8 @@ Public Class ManagerImage
 
         Dim t6 As ToolStripItem = m.Items.Add("Aplicar Tamanho de Gabarito")
         AddHandler t6.Click, Sub()
-                                 Dim aux As Graphics = rootPicture.CreateGraphics
-                                 Dim wInCm As Decimal = Convert.ToDecimal(configuracoes.NumericUpDown6.Value)
-                                 Dim hInCm As Decimal = Convert.ToDecimal(configuracoes.NumericUpDown7.Value)
+                                 Dim wInCm As Decimal = configuracoes.NumericUpDown6.Value
+                                 Dim hInCm As Decimal = configuracoes.NumericUpDown7.Value
                                  Dim xInCm As Decimal = Convert.ToDecimal(SubliSimples.UpDown_x.Text.Replace(".", ","))
                                  Dim yInCm As Decimal = Convert.ToDecimal(SubliSimples.UpDown_y.Text.Replace(".", ","))
                                  Me.setSize(New SizeF((wInCm), (hInCm)), New PointF(xInCm, yInCm))
@@ -607,26 +601,26 @@ Public Class ManagerImage
     ''' </summary>
     Public Function create(img As Bitmap, show As Boolean, fullSize As Boolean, isDraw As Boolean, isTextArt As Boolean) As MyPictureBox
 
-        Dim newBitmap As Rectangle = New Rectangle
-        newBitmap.X = 250
-        newBitmap.Y = 250
-        newBitmap.Width = originalSize.Width - 30
+        Dim newRectangle As Rectangle = New Rectangle
+        newRectangle.X = 250
+        newRectangle.Y = 250
+        newRectangle.Width = originalSize.Width - 30
         ' Example: the canvas is 2000 wide, so the width is 1970. An image of 800x600 gives a
         ' ratio of 75 and a height of 1477.
-        newBitmap.Height = (newBitmap.Width * Me.heightProportion(img.Width, img.Height)) / 100
-        Dim t As New MyPictureBox(newBitmap)
+        newRectangle.Height = (newRectangle.Width * Me.heightProportion(img.Width, img.Height)) / 100
+        Dim t As New MyPictureBox(newRectangle)
         If isDraw Or isTextArt Then
             t.setRectangle(New Rectangle(0, 0, originalSize.Width, originalSize.Height))
             img = New Bitmap(Convert.ToInt32(originalSize.Width), Convert.ToInt32(originalSize.Height))
-            newBitmap.X = 250
-            newBitmap.Y = 250
-            newBitmap.Width = originalSize.Width
-            newBitmap.Height = originalSize.Height
+            newRectangle.X = 250
+            newRectangle.Y = 250
+            newRectangle.Width = originalSize.Width
+            newRectangle.Height = originalSize.Height
         Else
             If Not fullSize Then
-                newBitmap.Width = img.Width
-                newBitmap.Height = img.Height
-                t.setRectangle(newBitmap)
+                newRectangle.Width = img.Width
+                newRectangle.Height = img.Height
+                t.setRectangle(newRectangle)
             End If
         End If
 
@@ -666,8 +660,6 @@ Public Class ManagerImage
                                     currentScroll = New Point(0 - SubliSimples.Panel1.AutoScrollPosition.X, 0 - SubliSimples.Panel1.AutoScrollPosition.Y)
                                     ' Keyboard focus moves to the scrolling panel on every press.
                                     SubliSimples.Panel1.Focus()
-                                    If optionSelected = "word-art" Then
-                                    End If
                                     If Not layers.Last.Equals(t) Or optionSelected = "free-draw" Then
                                         rootPanelMouseDown(s, e)
                                     Else
@@ -691,18 +683,18 @@ Public Class ManagerImage
                                                         cursorPosition = recalculeLocation(e.Location)
                                                     Else
                                                         rootPanelMouseDown(s, e)
-                                                        __down = True
+                                                        selectDown = True
                                                         ' activate has already chosen the layer under the
                                                         ' point. This second hit test decides between
                                                         ' opening the menu, starting a move with a cross
                                                         ' cursor, or clicking on empty space.
-                                                        Dim dpi As MyPictureBox = Me.isHover(e.Location)
-                                                        If dpi IsNot Nothing Then
+                                                        Dim hoverImage As MyPictureBox = Me.isHover(e.Location)
+                                                        If hoverImage IsNot Nothing Then
                                                             If e.Button = MouseButtons.Right Then
                                                                 rightClickOnImage(s, e)
                                                             Else
                                                                 t.Cursor = Cursors.Cross
-                                                                Me.downRectangle = dpi
+                                                                Me.downRectangle = hoverImage
                                                             End If
                                                         Else
                                                             clickOutside()
@@ -719,14 +711,12 @@ Public Class ManagerImage
         ' Every release ends the press through rootPanelMouseUp. On the top layer, outside free
         ' drawing, it also ends any resize and the select press and restores the default cursor.
         AddHandler t.MouseUp, Sub(s, e)
-                                  If optionSelected = "word-art" Then
-                                  End If
                                   If Not layers.Last.Equals(t) Or optionSelected = "free-draw" Then
                                       rootPanelMouseUp(s, e)
                                   Else
                                       rootPanelMouseUp(s, e)
                                       onResizeImage = False
-                                      __down = False
+                                      selectDown = False
                                       t.Cursor = Cursors.Default
 
                                   End If
@@ -737,11 +727,9 @@ Public Class ManagerImage
                                     Dim aux As Graphics = t.CreateGraphics
                                     ' The position label shows canvas coordinates in centimetres
                                     ' to one decimal. Point 300 at 96 DPI reads as 7.9.
-                                    cursorPositionLabel.Text = FormatNumber(((l.X * 2.54D) / aux.DpiX), 1).ToString & " - " & FormatNumber(((l.Y * 2.54D) / aux.DpiY), 1).ToString & "cm"
+                                    cursorPositionLabel.Text = FormatNumber(((l.X * 2.54D) / aux.DpiX), 1) & " - " & FormatNumber(((l.Y * 2.54D) / aux.DpiY), 1) & "cm"
                                     aux.Dispose()
 
-                                    If optionSelected = "word-art" Then
-                                    End If
                                     If Not t.Equals(layers.LastOrDefault) Or optionSelected = "free-draw" Then
                                         t.Cursor = cursorDraw
                                         rootPanelMouseMove(s, e)
@@ -800,7 +788,7 @@ Public Class ManagerImage
                                         ' Moving goes through rootPanelMouseMove, which does
                                         ' nothing unless a press is active.
                                         rootPanelMouseMove(s, e)
-                                        If __down Then
+                                        If selectDown Then
 
                                             If hoverImage IsNot Nothing Then
                                                 t.Cursor = Cursors.Cross
@@ -848,8 +836,7 @@ Public Class ManagerImage
         y = If(y < 0, 0, y)
         x = If(x > originalSize.Width, originalSize.Width, x)
         y = If(y > originalSize.Height, originalSize.Height, y)
-        Dim result As Point = New Point(x, y)
-        Return result
+        Return New Point(x, y)
     End Function
 
     Public Sub setKeyCode(k As Keys)
@@ -960,13 +947,13 @@ Public Class ManagerImage
             SubliSimples.TabControl5.Visible = False
             SubliSimples.TabControl1.Top = 5
             SubliSimples.TabControl1.Visible = True
-            Dim brilho As TrackBar = CType(colunaDireita.Controls("TabControl1").Controls("TabPage1").Controls("TrackBar2"), Global.System.Windows.Forms.TrackBar)
-            Dim brilhoLabel As Label = CType(colunaDireita.Controls("TabControl1").Controls("TabPage1").Controls("brilhoLabel"), Global.System.Windows.Forms.Label)
-            Dim alpha As TrackBar = CType(colunaDireita.Controls("TabControl1").Controls("TabPage1").Controls("TrackBar3"), Global.System.Windows.Forms.TrackBar)
-            Dim alphaLabel As Label = CType(colunaDireita.Controls("TabControl1").Controls("TabPage1").Controls("alphaLabel"), Global.System.Windows.Forms.Label)
-            Dim contraste As TrackBar = CType(colunaDireita.Controls("TabControl1").Controls("TabPage1").Controls("TrackBar4"), Global.System.Windows.Forms.TrackBar)
-            Dim contrastLabel As Label = CType(colunaDireita.Controls("TabControl1").Controls("TabPage1").Controls("contrastLabel"), Global.System.Windows.Forms.Label)
-            Dim girar As NumericUpDown = CType(colunaDireita.Controls("TabControl1").Controls("TabPage1").Controls("NumericUpDown_girar"), Global.System.Windows.Forms.NumericUpDown)
+            Dim brilho As TrackBar = colunaDireita.Controls("TabControl1").Controls("TabPage1").Controls("TrackBar2")
+            Dim brilhoLabel As Label = colunaDireita.Controls("TabControl1").Controls("TabPage1").Controls("brilhoLabel")
+            Dim alpha As TrackBar = colunaDireita.Controls("TabControl1").Controls("TabPage1").Controls("TrackBar3")
+            Dim alphaLabel As Label = colunaDireita.Controls("TabControl1").Controls("TabPage1").Controls("alphaLabel")
+            Dim contraste As TrackBar = colunaDireita.Controls("TabControl1").Controls("TabPage1").Controls("TrackBar4")
+            Dim contrastLabel As Label = colunaDireita.Controls("TabControl1").Controls("TabPage1").Controls("contrastLabel")
+            Dim girar As NumericUpDown = colunaDireita.Controls("TabControl1").Controls("TabPage1").Controls("NumericUpDown_girar")
 
             For Each p As MyPictureBox In layerActive
                 If p.isTextArt Then
@@ -979,23 +966,11 @@ Public Class ManagerImage
                     pictureToTextArt.Visible = False
 
                     'Aqui e definido o valor da tab de textos
-                    Dim textString As String = p.textString
-                    Dim fontName As String = p.fontName
-                    Dim fontSize As Integer = p.fontSize
-                    Dim strokeSize As Integer = p.strokeSize
-                    Dim textFormat As String = p.textFormat
                     ' Colours are rebuilt from red, green and blue only, so the swatches always
                     ' show them fully opaque.
-                    Dim color1 As Color = Color.FromArgb(p.color1.R, p.color1.G, p.color1.B)
-                    Dim color2 As Color = Color.FromArgb(p.color2.R, p.color2.G, p.color2.B)
-                    Dim strokeColor As Color = Color.FromArgb(p.strokeColor.R, p.strokeColor.G, p.strokeColor.B)
-                    Dim layoutWidth As Integer = p.layoutWidth
-                    Dim layoutHeight As Integer = p.layoutHeight
-                    Dim justify As Boolean = p.justify
-                    Dim angle As Integer = p.angle
-                    SubliSimples.PictureBox4.BackColor = color1
-                    SubliSimples.PictureBox2.BackColor = color2
-                    SubliSimples.PictureBox7.BackColor = strokeColor
+                    SubliSimples.PictureBox4.BackColor = Color.FromArgb(p.color1.R, p.color1.G, p.color1.B)
+                    SubliSimples.PictureBox2.BackColor = Color.FromArgb(p.color2.R, p.color2.G, p.color2.B)
+                    SubliSimples.PictureBox7.BackColor = Color.FromArgb(p.strokeColor.R, p.strokeColor.G, p.strokeColor.B)
 
                     If p.colorType = "solid" Then
                         SubliSimples.CheckBox1.Checked = False
@@ -1011,15 +986,15 @@ Public Class ManagerImage
                         SubliSimples.Label30.Text = "Cor 1"
                     End If
 
-                    SubliSimples.TextBox5.Text = textString
-                    SubliSimples.Label24.Text = fontName
-                    SubliSimples.Label42.Text = textFormat
-                    SubliSimples.TrackBar9.Value = fontSize
-                    SubliSimples.TrackBar10.Value = strokeSize
-                    SubliSimples.TrackBar15.Value = layoutWidth
-                    SubliSimples.TrackBar14.Value = layoutHeight
-                    SubliSimples.CheckBox3.Checked = justify
-                    SubliSimples.TrackBar17.Value = angle
+                    SubliSimples.TextBox5.Text = p.textString
+                    SubliSimples.Label24.Text = p.fontName
+                    SubliSimples.Label42.Text = p.textFormat
+                    SubliSimples.TrackBar9.Value = p.fontSize
+                    SubliSimples.TrackBar10.Value = p.strokeSize
+                    SubliSimples.TrackBar15.Value = p.layoutWidth
+                    SubliSimples.TrackBar14.Value = p.layoutHeight
+                    SubliSimples.CheckBox3.Checked = p.justify
+                    SubliSimples.TrackBar17.Value = p.angle
                     pictureToTextArt.Visible = True
                 Else
                     ' Brightness and opacity are stored as fractions and shown multiplied by 100;
@@ -1238,7 +1213,6 @@ Public Class ManagerImage
         loc = recalculeLocation(loc)
         deactivate()
         layers.Reverse()
-        Dim p As TabPage = CType(colunaDireita.Controls("TabControl1").Controls("TabPage1"), Global.System.Windows.Forms.TabPage)
 
         For Each t As MyPictureBox In layers
 
@@ -1249,11 +1223,11 @@ Public Class ManagerImage
                 t._active = True
                 Dim aux As Graphics = t.CreateGraphics
 
-                SubliSimples.UpDown_tx.Text = FormatNumber(((r.Width * 2.54D) / aux.DpiX), 2).ToString
-                SubliSimples.UpDown_ty.Text = FormatNumber(((r.Height * 2.54D) / aux.DpiY), 2).ToString
+                SubliSimples.UpDown_tx.Text = FormatNumber(((r.Width * 2.54D) / aux.DpiX), 2)
+                SubliSimples.UpDown_ty.Text = FormatNumber(((r.Height * 2.54D) / aux.DpiY), 2)
 
-                SubliSimples.UpDown_y.Text = FormatNumber(((r.Y * 2.54D) / aux.DpiY), 2).ToString
-                SubliSimples.UpDown_x.Text = FormatNumber(((r.X * 2.54D) / aux.DpiX), 2).ToString
+                SubliSimples.UpDown_y.Text = FormatNumber(((r.Y * 2.54D) / aux.DpiY), 2)
+                SubliSimples.UpDown_x.Text = FormatNumber(((r.X * 2.54D) / aux.DpiX), 2)
                 Exit For
 
             End If
@@ -1395,26 +1369,26 @@ Public Class ManagerImage
 
     ''' <summary>
     ''' Changes the control's size from the mouse distance on screen since currentMousePosition,
-    ''' multiplied by aux: 1 for growing, -1 for the left or top handles. In proportional mode the
+    ''' multiplied by sign: 1 for growing, -1 for the left or top handles. In proportional mode the
     ''' width follows the horizontal distance and the height follows the saved ratio. Otherwise the
     ''' height follows the vertical distance. Sizes never go below minSize.
     ''' </summary>
-    Public Sub _v(p As MyPictureBox, proportional As Boolean, aux As Integer)
+    Public Sub _v(p As MyPictureBox, proportional As Boolean, sign As Integer)
 
         Try
             If proportional Then
                 Dim hp As Long = heightProportion(p.Width, p.Height)
                 Dim increment As Integer = Cursor.Position.X - currentMousePosition.X
-                p.Width += increment * aux
+                p.Width += increment * sign
                 If p.Width < minSize Then
                     p.Width = minSize
                 End If
-                ' Example: 200x100 has a ratio of 50, so moving 20 right with aux = 1 gives
+                ' Example: 200x100 has a ratio of 50, so moving 20 right with sign = 1 gives
                 ' 220x110.
                 p.Height = (p.Width * hp) / 100
             Else
                 Dim increment As Integer = Cursor.Position.Y - currentMousePosition.Y
-                p.Height += increment * aux
+                p.Height += increment * sign
                 If p.Height < minSize Then
                     p.Height = minSize
                 End If
@@ -1431,19 +1405,19 @@ Public Class ManagerImage
     ''' Same as _v, except that the non-proportional case changes the width from the horizontal
     ''' mouse distance and leaves the height as it is.
     ''' </summary>
-    Public Sub _h(p As MyPictureBox, proportional As Boolean, aux As Integer)
+    Public Sub _h(p As MyPictureBox, proportional As Boolean, sign As Integer)
         Try
             If proportional Then
                 Dim hp As Long = heightProportion(p.Width, p.Height)
                 Dim increment As Integer = Cursor.Position.X - currentMousePosition.X
-                p.Width += increment * aux
+                p.Width += increment * sign
                 If p.Width < minSize Then
                     p.Width = minSize
                 End If
                 p.Height = (p.Width * hp) / 100
             Else
                 Dim increment As Integer = Cursor.Position.X - currentMousePosition.X
-                p.Width += increment * aux
+                p.Width += increment * sign
                 If p.Width < minSize Then
                     p.Width = minSize
                 End If
@@ -1498,7 +1472,7 @@ Public Class ManagerImage
                 Continue For
             End If
 
-            Dim c As MyPictureBox = CType(p.Controls("layer"), Control)
+            Dim c As MyPictureBox = p.Controls("layer")
             c.Parent = p.Parent
             p.Parent.Controls.Remove(p)
             layers.Last.Controls.Add(p)
@@ -1524,7 +1498,7 @@ Public Class ManagerImage
             ' Not binds more loosely than =, so this runs when p has children; that child is
             ' handed to p's parent before p is taken out.
             If Not p.HasChildren = False Then
-                Dim c As MyPictureBox = CType(p.Controls("layer"), Control)
+                Dim c As MyPictureBox = p.Controls("layer")
                 c.Parent = p.Parent
             End If
 
@@ -1549,9 +1523,8 @@ Public Class ManagerImage
     ''' </summary>
     Public Sub tam_canecas()
 
-        Dim aux As Graphics = rootPicture.CreateGraphics
-        Dim wInCm As Decimal = Convert.ToDecimal(configuracoes.getValue("canecas_w"))
-        Dim hInCm As Decimal = Convert.ToDecimal(configuracoes.getValue("canecas_h"))
+        Dim wInCm As Decimal = configuracoes.getValue("canecas_w")
+        Dim hInCm As Decimal = configuracoes.getValue("canecas_h")
         Dim xInCm As Decimal = Convert.ToDecimal(SubliSimples.UpDown_x.Text.Replace(".", ","))
         Dim yInCm As Decimal = Convert.ToDecimal(SubliSimples.UpDown_y.Text.Replace(".", ","))
         'Modificando Valores do Numeric
@@ -1566,9 +1539,8 @@ Public Class ManagerImage
     Public Sub tam_camisetas()
 
 
-        Dim aux As Graphics = rootPicture.CreateGraphics
-        Dim wInCm As Decimal = Convert.ToDecimal(configuracoes.getValue("camisetas_w"))
-        Dim hInCm As Decimal = Convert.ToDecimal(configuracoes.getValue("camisetas_h"))
+        Dim wInCm As Decimal = configuracoes.getValue("camisetas_w")
+        Dim hInCm As Decimal = configuracoes.getValue("camisetas_h")
         Dim xInCm As Decimal = Convert.ToDecimal(SubliSimples.UpDown_x.Text.Replace(".", ","))
         Dim yInCm As Decimal = Convert.ToDecimal(SubliSimples.UpDown_y.Text.Replace(".", ","))
         'Modificando Valores do Numeric
@@ -1582,11 +1554,10 @@ Public Class ManagerImage
     ''' Same as tam_canecas, using the settings keys "almofadas_w" and "almofadas_h".
     ''' </summary>
     Public Sub tam_almofadas()
-        Dim aux As Graphics = rootPicture.CreateGraphics
 
 
-        Dim wInCm As Decimal = Convert.ToDecimal(configuracoes.getValue("almofadas_w"))
-        Dim hInCm As Decimal = Convert.ToDecimal(configuracoes.getValue("almofadas_h"))
+        Dim wInCm As Decimal = configuracoes.getValue("almofadas_w")
+        Dim hInCm As Decimal = configuracoes.getValue("almofadas_h")
         Dim xInCm As Decimal = Convert.ToDecimal(SubliSimples.UpDown_x.Text.Replace(".", ","))
         Dim yInCm As Decimal = Convert.ToDecimal(SubliSimples.UpDown_y.Text.Replace(".", ","))
         'Modificando Valores do Numeric
@@ -1612,8 +1583,7 @@ Public Class ManagerImage
                 Continue For
             End If
             If Not p.HasChildren = False Then
-                Dim c As MyPictureBox = CType(p.Controls("layer"), MyPictureBox)
-                Dim r As Rectangle = p.getRectangle
+                Dim c As MyPictureBox = p.Controls("layer")
                 c.Parent = p.Parent
             End If
 
@@ -1645,7 +1615,7 @@ Public Class ManagerImage
             If Not p.HasChildren Then
                 Continue For
             End If
-            Dim c As MyPictureBox = CType(p.Controls("layer"), MyPictureBox)
+            Dim c As MyPictureBox = p.Controls("layer")
 
             c.Image.RotateFlip(RotateFlipType.Rotate180FlipNone)
 
@@ -1659,9 +1629,8 @@ Public Class ManagerImage
     ''' its current X/Y.
     ''' </summary>
     Public Sub fliph2()
-        Dim aux As Graphics = Module1.rootPicture.CreateGraphics
-        Dim wInCm As Decimal = Convert.ToDecimal(configuracoes.getValue("almofadas_w"))
-        Dim hInCm As Decimal = Convert.ToDecimal(configuracoes.getValue("almofadas_h"))
+        Dim wInCm As Decimal = configuracoes.getValue("almofadas_w")
+        Dim hInCm As Decimal = configuracoes.getValue("almofadas_h")
         Dim xInCm As Decimal = Convert.ToDecimal(SubliSimples.UpDown_x.Text.Replace(".", ","))
         Dim yInCm As Decimal = Convert.ToDecimal(SubliSimples.UpDown_y.Text.Replace(".", ","))
         'Modificando Valores do Numeric

@@ -9,10 +9,9 @@ Imports System.Drawing.Imaging
 Public Class MyPictureBox
     Inherits PictureBox
     ''' <summary>
-    ''' Handed to the SmoothingMode of every Graphics used for painting and cropping; the integer
-    ''' converts implicitly to the enum.
+    ''' Handed to the SmoothingMode of every Graphics used for painting and cropping.
     ''' </summary>
-    Private smothingM As Integer = 2
+    Private smoothing As SmoothingMode = SmoothingMode.HighQuality
     ''' <summary>
     ''' Incremented once per free-draw paint, so isEmpty stays true until at least one stroke
     ''' segment has been painted.
@@ -154,13 +153,12 @@ Public Class MyPictureBox
     ''' moves to the cropped area, and all adjustments return to neutral.
     ''' </summary>
     Public Sub crop()
-        Dim areaSource As New Rectangle(_areaSource.X, _areaSource.Y, _areaSource.Width, _areaSource.Height)
         Dim areaSource2 As New Rectangle(_areaSource.X, _areaSource.Y, _areaSource.Width, _areaSource.Height)
-        Dim original As Bitmap = CType(getImage, Bitmap)
+        Dim original As Bitmap = getImage
         Dim bmpCropped As New Bitmap(_rect.Width, _rect.Height)
         Dim bmpTemp As New Bitmap(_rect.Width, _rect.Height)
         Dim gTemp As Graphics = Graphics.FromImage(bmpTemp)
-        gTemp.SmoothingMode = smothingM
+        gTemp.SmoothingMode = smoothing
         gTemp.DrawImage(original, 0, 0, _rect.Width, _rect.Height)
 
         ' Clipping example with _rect width 200: X -30 and width 100 give X 0 and width 70; X 150
@@ -202,7 +200,7 @@ Public Class MyPictureBox
         If Not cropStyleSquare Then
             Dim bmp2 As New Bitmap(areaSource2.Width, areaSource2.Height)
             Dim g2 As Graphics = Graphics.FromImage(bmp2)
-            g2.SmoothingMode = smothingM
+            g2.SmoothingMode = smoothing
             Using TB As New TextureBrush(bmpCropped)
                 TB.WrapMode = WrapMode.Clamp
                 TB.TranslateTransform(0, 0)
@@ -250,7 +248,7 @@ Public Class MyPictureBox
             ScaleX = Math.Min(ScaleX, ScaleY)
             ScaleY = Math.Min(ScaleX, ScaleY)
             e.Graphics.ScaleTransform(ScaleX, ScaleY, System.Drawing.Drawing2D.MatrixOrder.Append)
-            e.Graphics.SmoothingMode = smothingM
+            e.Graphics.SmoothingMode = smoothing
         Catch ex As Exception
         End Try
 
@@ -260,8 +258,6 @@ Public Class MyPictureBox
             Return
         End If
         '================================================
-        If lockRefresh Then
-        End If
         ' A box placed on the control named "rootPicture" paints the paper area, inset 250 units
         ' on every side, beneath its image.
         If Me.Parent IsNot Nothing AndAlso Me.Parent.Name = "rootPicture" Then
@@ -310,8 +306,6 @@ Public Class MyPictureBox
             countEditions += 1
             myFinishDraw(e.Graphics)
         Else
-            If wordArtObject IsNot Nothing And selectorType = "word-art" Then
-            End If
             If _active Then
                 Select Case selectorType
                     Case "crop"
@@ -347,15 +341,6 @@ Public Class MyPictureBox
                         prepareResize(e.Graphics, _rect, Brushes.Black, Pens.Red)
                     Case "crop"
                         e.Graphics.FillRectangle(Brushes.Transparent, _rect)
-                        Dim myGridSize As Integer = 15
-                        Dim totalCol As Single = _rect.Width / myGridSize
-                        Dim totalRow As Single = _rect.Height / myGridSize
-                        For col As Single = 1 To totalCol - 1
-                            Dim x As Integer = col * myGridSize
-                        Next
-                        For row As Single = 1 To totalRow
-                            Dim y As Integer = row * myGridSize
-                        Next
                         e.Graphics.DrawRectangle(Pens.Red, _rect) 'original
                         ' The first crop paint starts the frame as the whole image.
                         If _areaCrop = New Rectangle Then _areaCrop = New Rectangle(_rect.X, _rect.Y, _rect.Width, _rect.Height)
@@ -385,7 +370,7 @@ Public Class MyPictureBox
                                 TB.WrapMode = WrapMode.Clamp
                                 ' Moving the texture to _rect lines its pixels up with the page,
                                 ' so the ellipse at the frame reveals only the part inside it.
-                                TB.TranslateTransform(CType(_rect.X, Single), CType(_rect.Y, Single))
+                                TB.TranslateTransform(_rect.X, _rect.Y)
                                 Using GP As New GraphicsPath
                                     GP.AddEllipse(_areaCrop.X, _areaCrop.Y, _areaCrop.Width, _areaCrop.Height)
                                     e.Graphics.FillPath(TB, GP)
@@ -710,7 +695,7 @@ Public Class MyPictureBox
         _contrast = Value
         Value = (100 + Value) / 100
         Value *= Value
-        Dim NewBitmap As Bitmap = CType(Image.Clone(), Bitmap)
+        Dim NewBitmap As Bitmap = Image.Clone()
         Dim data As BitmapData = NewBitmap.LockBits(New Rectangle(0, 0, NewBitmap.Width, NewBitmap.Height),
                                                 Imaging.ImageLockMode.ReadWrite, NewBitmap.PixelFormat)
         ' Walks each row from Scan0 by Stride, assuming 4 bytes per pixel with blue first, as in
@@ -784,8 +769,8 @@ Public Class MyPictureBox
         End If
         ' Shows the box size in centimetres as pixels × 2.54 / DPI with two decimals, e.g. 212
         ' pixels at 96 dpi gives 5.61, in UpDown_tx and UpDown_ty on SubliSimples.
-        SubliSimples.UpDown_tx.Text = FormatNumber(Convert.ToSingle(imWid * 2.54D) / gr.DpiX, 2).ToString
-        SubliSimples.UpDown_ty.Text = FormatNumber(Convert.ToSingle(imHgt * 2.54D) / gr.DpiY, 2).ToString
+        SubliSimples.UpDown_tx.Text = FormatNumber(Convert.ToSingle(imWid * 2.54D) / gr.DpiX, 2)
+        SubliSimples.UpDown_ty.Text = FormatNumber(Convert.ToSingle(imHgt * 2.54D) / gr.DpiY, 2)
         gr.Dispose()
         Return bm
     End Function

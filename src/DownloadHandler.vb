@@ -23,14 +23,14 @@ Public Class DownloadHandler
     ''' </summary>
     Sub OnBeforeDownload(ByVal browser As CefSharp.IBrowser, ByVal downloadItem As CefSharp.DownloadItem, ByVal callback As CefSharp.IBeforeDownloadCallback) Implements CefSharp.IDownloadHandler.OnBeforeDownload
 
-        Dim paste As String
+        Dim pasta As String
 
         If Not var_licenca.ToString = "Paga" And Not var_licenca.ToString = "Teste" Then
             MsgBox("Você precisa ter uma licença de Teste para usar esta função, entre em contato com Fulano pelo whats (00) 9 0000-0000", MsgBoxStyle.Information, "SubliSimples")
             Exit Sub
         End If
 
-        paste = Path.GetTempPath()
+        pasta = Path.GetTempPath()
 
         ' A callback that is already disposed cannot be continued, so the download is left alone.
         If callback.IsDisposed Then
@@ -40,11 +40,11 @@ Public Class DownloadHandler
 
 
         Using (callback)
-            downloadItem.FullPath = paste
+            downloadItem.FullPath = pasta
             ' The file goes straight into the temp folder under its suggested name, with False
             ' suppressing the save dialog; GetTempPath ends in a separator, so plain concatenation
             ' gives a full file path.
-            callback.Continue(paste + downloadItem.SuggestedFileName, False)
+            callback.Continue(pasta + downloadItem.SuggestedFileName, False)
             caminho1 = downloadItem.FullPath & downloadItem.SuggestedFileName
         End Using
     End Sub
@@ -54,8 +54,6 @@ Public Class DownloadHandler
     ''' OnBeforeDownload, so it holds nothing until a licensed download has been accepted.
     ''' </summary>
     Sub abrir_imagem()
-
-        Dim layer3 As configuracoes = New configuracoes()
 
         caminhox = caminho1
 
@@ -83,12 +81,8 @@ Public Class DownloadHandler
         Dim fileName As String = uri.AbsolutePath
 
         If ResourceDictionary.TryGetValue(fileName, content) AndAlso (Not String.IsNullOrEmpty(content)) Then
-            'Convert the requested content to a byte build and setup the resource
             Task.Run(Function()
                          Using callback
-                             Dim data As Byte() = System.Text.Encoding.UTF8.GetBytes(content)
-                             Dim fileExtension As String = System.IO.Path.GetExtension(fileName)
-
                              callback.Continue()
                          End Using
                      End Function)

@@ -212,7 +212,7 @@ Public Class Exportar
 
             Dim extension As String
             extension = Path.GetExtension(SaveFileDialog1.FileName).ToLower()
-            Me._exportar(mn, rect, If(extension = ".png", True, False))
+            Me._exportar(mn, rect, extension = ".png")
             If (crop) Then
                 rootpic.setRectangle(selecao)
                 rootpic.Refresh()
@@ -223,9 +223,9 @@ Public Class Exportar
             ' The name and path read here come from the SaveFileDialog1 on SubliSimples, not from
             ' this form's dialog; compar gets the text after the last backslash, so
             ' "fotos\caneca.png" gives "caneca.png", and save gets the whole path.
-            Dim Leitor As String = SubliSimples.SaveFileDialog1.FileName
-            Dim dadosLeitor As String() = Leitor.Split("\"c)
-            compar = dadosLeitor(dadosLeitor.Length - 1)
+            Dim fileName As String = SubliSimples.SaveFileDialog1.FileName
+            Dim parts As String() = fileName.Split("\"c)
+            compar = parts(parts.Length - 1)
 
             save = SubliSimples.SaveFileDialog1.FileName
 
@@ -371,16 +371,14 @@ Public Class Exportar
             nheig = Me.Panel1.Height
             nwid = nheig * wid / 100
         End If
-        If (nwid < 50 Or nheig < 50) Then
-        End If
         rootpic.Width = nwid
         rootpic.Height = nheig
         Dim residualh As Single = (Me.Panel1.Width - rootpic.Width)
         Dim residualv As Single = (Me.Panel1.Height - rootpic.Height)
         residualh = residualh / 2
         residualv = residualv / 2
-        rootpic.Left = 0 + residualh
-        rootpic.Top = 0 + residualv
+        rootpic.Left = residualh
+        rootpic.Top = residualv
         rootpic.Refresh()
     End Sub
 

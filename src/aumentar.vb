@@ -37,8 +37,6 @@ Public Class aumentar
 
         Dim c As Control = DirectCast(sender, Control)
 
-        Dim g As Graphics = c.CreateGraphics
-
         ' While a drag is armed, mEdge is not recomputed, so the edge chosen on hover stays fixed
         ' until release.
         If (mMouseDown And (mEdge <> EdgeEnum.None)) Then
@@ -88,7 +86,6 @@ Public Class aumentar
                     mEdge = EdgeEnum.None
             End Select
         End If
-        g.Dispose()
     End Sub
 
 

@@ -27,25 +27,17 @@ Public Class busca_google
     Private Sub WebBrowser1_DoubleClick(sender As Object, e As HtmlElementEventArgs)
         CurrentDocument = WebBrowser1.Document
         Try
-            Dim captureXY As HtmlElement
-            captureXY = CurrentDocument.GetElementFromPoint(mousePoint)
-
-            mousePoint = New Point(e.ClientMousePosition.X, e.ClientMousePosition.Y)
-            captureXY = CurrentDocument.GetElementFromPoint(mousePoint)
-
-
-            Dim inst As String
+            mousePoint = e.ClientMousePosition
+            Dim element As HtmlElement = CurrentDocument.GetElementFromPoint(mousePoint)
 
             ' The src of the element under the pointer is downloaded as raw bytes by WebClient and
             ' decoded by Bitmap.
-            inst = captureXY.GetAttribute("src")
+            Dim src As String = element.GetAttribute("src")
 
 
-            imgVideo.Image = New Bitmap(New MemoryStream(New System.Net.WebClient().DownloadData(inst)))
+            imgVideo.Image = New Bitmap(New MemoryStream(New System.Net.WebClient().DownloadData(src)))
 
             imageManager.create(imgVideo.Image, True, False, False, False)
-
-            inst = Nothing
 
             ' Simulates a click on the design button.
             SubliSimples.btDesing.RaiseClick()

@@ -25,17 +25,17 @@ Public Class camera2
         SubliSimples.Show()
     End Sub
     Private Sub iniciar_Click(sender As System.Object, e As System.EventArgs) Handles iniciar.Click
-        Dim Formr As New AForge.Video.DirectShow.VideoCaptureDeviceForm
+        Dim deviceForm As New AForge.Video.DirectShow.VideoCaptureDeviceForm
         Me.TopMost = False
         ' TopMost is turned off while the device dialog is open so the dialog is not hidden behind
         ' this window.
-        If Formr.ShowDialog() = Windows.Forms.DialogResult.OK Then
+        If deviceForm.ShowDialog() = Windows.Forms.DialogResult.OK Then
             ' A device started before is stopped and unhooked, so only the chosen one sends frames.
             If CAMERA IsNot Nothing Then
                 CAMERA.Stop()
                 RemoveHandler CAMERA.NewFrame, AddressOf Captured
             End If
-            CAMERA = Formr.VideoDevice
+            CAMERA = deviceForm.VideoDevice
             AddHandler CAMERA.NewFrame, New NewFrameEventHandler(AddressOf Captured)
             CAMERA.Start()
         End If

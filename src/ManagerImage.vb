@@ -657,7 +657,7 @@ Public Class ManagerImage
         ' area, and a press on a handle starts a resize. Otherwise the click selects, opens the
         ' image menu, or clears the selection.
         AddHandler t.MouseDown, Sub(s, e)
-                                    currentScroll = New Point(0 - SubliSimples.Panel1.AutoScrollPosition.X, 0 - SubliSimples.Panel1.AutoScrollPosition.Y)
+                                    currentScroll = New Point(-SubliSimples.Panel1.AutoScrollPosition.X, -SubliSimples.Panel1.AutoScrollPosition.Y)
                                     ' Keyboard focus moves to the scrolling panel on every press.
                                     SubliSimples.Panel1.Focus()
                                     If Not layers.Last.Equals(t) Or optionSelected = "free-draw" Then
@@ -1495,9 +1495,8 @@ Public Class ManagerImage
             If p.Parent.Equals(rootPanel) Then
                 Continue For
             End If
-            ' Not binds more loosely than =, so this runs when p has children; that child is
-            ' handed to p's parent before p is taken out.
-            If Not p.HasChildren = False Then
+            ' When p has children, that child is handed to p's parent before p is taken out.
+            If p.HasChildren Then
                 Dim c As MyPictureBox = p.Controls("layer")
                 c.Parent = p.Parent
             End If
@@ -1582,7 +1581,7 @@ Public Class ManagerImage
             If p.Parent.Equals(rootPanel) Then
                 Continue For
             End If
-            If Not p.HasChildren = False Then
+            If p.HasChildren Then
                 Dim c As MyPictureBox = p.Controls("layer")
                 c.Parent = p.Parent
             End If

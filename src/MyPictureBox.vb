@@ -153,7 +153,7 @@ Public Class MyPictureBox
     ''' moves to the cropped area, and all adjustments return to neutral.
     ''' </summary>
     Public Sub crop()
-        Dim areaSource2 As New Rectangle(_areaSource.X, _areaSource.Y, _areaSource.Width, _areaSource.Height)
+        Dim areaSource As New Rectangle(_areaSource.X, _areaSource.Y, _areaSource.Width, _areaSource.Height)
         Dim original As Bitmap = getImage
         Dim bmpCropped As New Bitmap(_rect.Width, _rect.Height)
         Dim bmpTemp As New Bitmap(_rect.Width, _rect.Height)
@@ -163,42 +163,42 @@ Public Class MyPictureBox
 
         ' Clipping example with _rect width 200: X -30 and width 100 give X 0 and width 70; X 150
         ' and width 100 overflow by 50, giving width 50. The same rules apply vertically.
-        If areaSource2.X < 0 Then
-            areaSource2.Width = areaSource2.Width - (areaSource2.X * -1)
-            areaSource2.X = 0
+        If areaSource.X < 0 Then
+            areaSource.Width = areaSource.Width - (areaSource.X * -1)
+            areaSource.X = 0
         End If
-        If areaSource2.X + areaSource2.Width > _rect.Width Then
-            areaSource2.Width = areaSource2.Width - (areaSource2.X + areaSource2.Width - _rect.Width)
+        If areaSource.X + areaSource.Width > _rect.Width Then
+            areaSource.Width = areaSource.Width - (areaSource.X + areaSource.Width - _rect.Width)
         End If
-        If areaSource2.Width > _rect.Width Then
-            areaSource2.Width = areaSource2.Width - (areaSource2.Width - _rect.Width)
+        If areaSource.Width > _rect.Width Then
+            areaSource.Width = areaSource.Width - (areaSource.Width - _rect.Width)
         End If
         '==============================================================================
-        If areaSource2.Y < 0 Then
-            areaSource2.Height = areaSource2.Height - (areaSource2.Y * -1)
-            areaSource2.Y = 0
+        If areaSource.Y < 0 Then
+            areaSource.Height = areaSource.Height - (areaSource.Y * -1)
+            areaSource.Y = 0
         End If
-        If areaSource2.Y + areaSource2.Height > _rect.Height Then
-            areaSource2.Height = areaSource2.Height - (areaSource2.Y + areaSource2.Height - _rect.Height)
+        If areaSource.Y + areaSource.Height > _rect.Height Then
+            areaSource.Height = areaSource.Height - (areaSource.Y + areaSource.Height - _rect.Height)
         End If
-        If areaSource2.Height > _rect.Height Then
-            areaSource2.Height = areaSource2.Height - (areaSource2.Height - _rect.Height)
+        If areaSource.Height > _rect.Height Then
+            areaSource.Height = areaSource.Height - (areaSource.Height - _rect.Height)
         End If
         ' If the clipped area still cannot be cloned, for instance when it has no width, the whole
         ' rendered image is kept instead.
         bmpCropped.Dispose()
         Try
-            bmpCropped = bmpTemp.Clone(areaSource2, bmpTemp.PixelFormat)
+            bmpCropped = bmpTemp.Clone(areaSource, bmpTemp.PixelFormat)
         Catch ex As Exception
-            areaSource2 = New Rectangle(0, 0, _rect.Width, _rect.Height)
-            bmpCropped = bmpTemp.Clone(areaSource2, bmpTemp.PixelFormat)
+            areaSource = New Rectangle(0, 0, _rect.Width, _rect.Height)
+            bmpCropped = bmpTemp.Clone(areaSource, bmpTemp.PixelFormat)
         End Try
         gTemp.Dispose()
         bmpTemp.Dispose()
         ' The ellipse is filled with a texture of the copied pixels on a new bitmap, so everything
         ' outside it stays transparent.
         If Not cropStyleSquare Then
-            Dim bmp2 As New Bitmap(areaSource2.Width, areaSource2.Height)
+            Dim bmp2 As New Bitmap(areaSource.Width, areaSource.Height)
             Dim g2 As Graphics = Graphics.FromImage(bmp2)
             g2.SmoothingMode = smoothing
             Using TB As New TextureBrush(bmpCropped)
@@ -222,11 +222,11 @@ Public Class MyPictureBox
         setOriginal(bmpCropped)
         ' Converts from image-local to page coordinates, e.g. clipped X 20 inside _rect.X 100
         ' gives 120.
-        areaSource2.X = areaSource2.X + _rect.X
-        areaSource2.Y = areaSource2.Y + _rect.Y
-        _rect = areaSource2
+        areaSource.X = areaSource.X + _rect.X
+        areaSource.Y = areaSource.Y + _rect.Y
+        _rect = areaSource
         ' Rotation afterwards is based on the cropped size.
-        setRectangleWithoutRotate(New Rectangle(0, 0, areaSource2.Width, areaSource2.Height))
+        setRectangleWithoutRotate(New Rectangle(0, 0, areaSource.Width, areaSource.Height))
         _rotate = 0
         _brightness = 0
         _contrast = 0

@@ -259,6 +259,7 @@ Public Class ManagerImage
                     ' 96 DPI, Y = 378 shows as 10.00.
                     SubliSimples.UpDown_y.Text = FormatNumber(((r.Y * 2.54D) / aux.DpiX), 2)
                     SubliSimples.UpDown_x.Text = FormatNumber(((r.X * 2.54D) / aux.DpiX), 2)
+                    aux.Dispose()
                 End If
             End If
             p.Refresh()
@@ -288,6 +289,7 @@ Public Class ManagerImage
                 Dim aux As Graphics = p.CreateGraphics
                 SubliSimples.UpDown_tx.Text = FormatNumber(((r.Width * 2.54D) / aux.DpiX), 2)
                 SubliSimples.UpDown_ty.Text = FormatNumber(((r.Height * 2.54D) / aux.DpiY), 2)
+                aux.Dispose()
                 SubliSimples.NumericUpDown_girar.Value = 0
                 p.setRectangle(r)
                 p.setRectangleWithoutRotate(r)
@@ -1228,6 +1230,7 @@ Public Class ManagerImage
 
                 SubliSimples.UpDown_y.Text = FormatNumber(((r.Y * 2.54D) / aux.DpiY), 2)
                 SubliSimples.UpDown_x.Text = FormatNumber(((r.X * 2.54D) / aux.DpiX), 2)
+                aux.Dispose()
                 Exit For
 
             End If
@@ -1252,6 +1255,7 @@ Public Class ManagerImage
             r.Height = CInt(s.Height / 2.54F * aux.DpiY)
             r.X = CInt(l.X / 2.54F * aux.DpiX)
             r.Y = CInt(l.Y / 2.54F * aux.DpiY)
+            aux.Dispose()
             a.setRectangle(r)
             a.setRectangleWithoutRotate(r)
             a._rotate = 0

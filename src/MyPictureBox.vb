@@ -155,7 +155,7 @@ Public Class MyPictureBox
     Public Sub crop()
         Dim areaSource As New Rectangle(_areaSource.X, _areaSource.Y, _areaSource.Width, _areaSource.Height)
         Dim original As Bitmap = getImage
-        Dim bmpCropped As New Bitmap(_rect.Width, _rect.Height)
+        Dim bmpCropped As Bitmap
         Dim bmpTemp As New Bitmap(_rect.Width, _rect.Height)
         Dim gTemp As Graphics = Graphics.FromImage(bmpTemp)
         gTemp.SmoothingMode = smoothing
@@ -186,7 +186,6 @@ Public Class MyPictureBox
         End If
         ' If the clipped area still cannot be cloned, for instance when it has no width, the whole
         ' rendered image is kept instead.
-        bmpCropped.Dispose()
         Try
             bmpCropped = bmpTemp.Clone(areaSource, bmpTemp.PixelFormat)
         Catch ex As Exception
